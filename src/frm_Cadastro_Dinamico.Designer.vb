@@ -390,6 +390,7 @@ Partial Class frm_Cadastro_Dinamico
         Me.txt_Valor.Name = "txt_Valor"
         Me.txt_Valor.Size = New System.Drawing.Size(134, 23)
         Me.txt_Valor.TabIndex = 5
+        Me.txt_Valor.Tag = "15;2"
         Me.txt_Valor.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lbl_Valor

@@ -572,6 +572,8 @@ Public Class frm_Cadastro_Dinamico
                             Case 7
                                 lint_Max_Length = lint_Max_Length + 40
                         End Select
+                        txt_Id_Aneel.MaxLength = lint_Id_Aneel
+                        txt_Id_Aneel.Width = lint_Max_Length
                     End If
                 End If
 
