@@ -1,12 +1,13 @@
 ''' <summary>
 ''' Lists the id, code and description of a table's rows; the text typed in the filter keeps only
-''' the rows that hold it. Double-click, Enter or Selecionar picks the selected row.
+''' the rows that hold it. Double-click, Enter or Selecionar picks the selected row, at first the
+''' first one listed.
 ''' </summary>
 Public Class Frm_Pesquisa
     Inherits Form
 
-    Friend WithEvents txt_Filtro As New TextBox With {.Dock = DockStyle.Top}
-    Friend WithEvents lvw_Registros As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True,
+    Friend WithEvents txt_Filtro As New TextBox With {.Dock = DockStyle.Top, .TabIndex = 0}
+    Friend WithEvents lvw_Registros As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .TabIndex = 1,
                                                           .MultiSelect = False, .HideSelection = False}
     Friend WithEvents btn_Selecionar As New Button With {.Dock = DockStyle.Bottom, .Text = "&Selecionar"}
     Dim ilstRegistros As New List(Of ListViewItem)
@@ -33,7 +34,7 @@ Public Class Frm_Pesquisa
                 lrecDados.MoveNext()
             End While
         End If
-        lvw_Registros.Items.AddRange(ilstRegistros.ToArray())
+        txt_Filtro_TextChanged(txt_Filtro, EventArgs.Empty)
     End Sub
 
     Private Sub txt_Filtro_TextChanged(sender As Object, e As EventArgs) Handles txt_Filtro.TextChanged
@@ -43,6 +44,8 @@ Public Class Frm_Pesquisa
                 lvw_Registros.Items.Add(loRegistro)
             End If
         Next
+        ' The first row listed is selected, so Enter picks it.
+        If (lvw_Registros.Items.Count > 0) Then lvw_Registros.Items(0).Selected = True
     End Sub
 
     Private Sub Selecionar(sender As Object, e As EventArgs) Handles btn_Selecionar.Click, lvw_Registros.ItemActivate
