@@ -28,7 +28,7 @@ Public MustInherit Class Base
 
     ''' <summary>
     ''' Answers for the next modal windows, in order: a DialogResult for a message box, an
-    ''' Action(Of Form) for a dialog. Once they run out, a message box gets OK.
+    ''' Sub(pDialogo As Form) for a dialog. Once they run out, a message box gets OK.
     ''' </summary>
     Protected Sub Responder(ParamArray pRespostas As Object())
         For Each loResposta In pRespostas
@@ -43,7 +43,7 @@ Public MustInherit Class Base
                 Mensagens.Add(lfrmModal.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lfrmModal))
                 lfrmModal.DialogResult = loResposta
             Else
-                CType(loResposta, Action(Of Form))(lfrmModal)
+                CType(loResposta, [Delegate]).DynamicInvoke(lfrmModal)
             End If
         Next
     End Sub
@@ -71,11 +71,13 @@ Public MustInherit Class Base
     End Function
 
     ''' <summary>
-    ''' Runs xdotool with pArgumentos (keys, text or clicks for the window that has the focus) and
-    ''' lets the program handle what it sent.
+    ''' Gives pJanela's active control the keyboard focus back, as a window manager does when a
+    ''' dialog closes, then runs xdotool with pComandos (keys, text or clicks) and lets the program
+    ''' handle them.
     ''' </summary>
-    Protected Shared Sub Xdotool(pArgumentos As String)
-        Process.Start("xdotool", pArgumentos).WaitForExit()
+    Protected Shared Sub Xdotool(pJanela As Form, pComandos As String)
+        pJanela.ActiveControl?.Focus()
+        Process.Start("xdotool", pComandos).WaitForExit()
         Esperar()
     End Sub
 
