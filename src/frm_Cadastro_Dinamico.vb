@@ -263,14 +263,15 @@ Public Class frm_Cadastro_Dinamico
                 End If
             End If
         Catch ex As Exception
-            ' ROLLBACK runs only when the ADODB connection holds errors, and the message shows the
-            ' last of them. Any other exception only shows its message.
+            ' When the ADODB connection holds errors, the message shows the last of them. Any other
+            ' exception shows its own message. ROLLBACK runs in both cases, so a transaction started
+            ' above never stays open.
             If (Clas_MySQL.Adodb_Connection.Errors.Count > 0) Then
                 MessageBox.Show("Erro: " + Clas_MySQL.Adodb_Connection.Errors.Item(Clas_MySQL.Adodb_Connection.Errors.Count - 1).Description.ToString(), Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Clas_MySQL.Adodb_Connection.Execute("ROLLBACK")
             Else
                 MessageBox.Show("Erro: " + ex.Message, Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
+            Clas_MySQL.Adodb_Connection.Execute("ROLLBACK")
         End Try
     End Sub
 
@@ -516,7 +517,7 @@ Public Class frm_Cadastro_Dinamico
         End If
     End Sub
 
-    Private Sub txt_Quant_Fios_Fases_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txt_Quant_Fios.KeyPress, txt_Fases.KeyPress
+    Private Sub txt_Quant_Fios_Fases_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txt_Quant_Fios.KeyPress, txt_Fases.KeyPress, txt_Sig_r.KeyPress, txt_Sari.KeyPress
         If (sender.Visible) Then
             Integer_Only(e.KeyChar, Chr(0))
         End If
