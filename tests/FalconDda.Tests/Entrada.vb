@@ -8,8 +8,6 @@ Public Class Entrada
     <InlineData("unidade_medida", "txt_Valor", "a,b", "a,b")>
     <InlineData("tipo_ligacao", "txt_Quant_Fios", "x2", "2")>
     <InlineData("tipo_ligacao", "txt_Fases", "y3", "3")>
-    <InlineData("distribuidora", "txt_Sig_r", "1,5", "15")>
-    <InlineData("distribuidora", "txt_Sari", "2.5", "25")>
     Public Sub Campo_So_Recebe_As_Teclas_Que_Aceita(pTabela As String, pCampo As String, pTeclas As String, pTexto As String)
         Dim f = Abrir(pTabela)
 

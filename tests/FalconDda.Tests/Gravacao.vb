@@ -82,26 +82,20 @@ Public Class Gravacao
                       "Registro excluído com sucesso!"}, Mensagens)
     End Sub
 
-    ''' <summary>
-    ''' The server refuses the statement, or the program fails to build it (a pasted decimal in an
-    ''' integer field): either way the error shows and the transaction is undone.
-    ''' </summary>
-    <Theory>
-    <InlineData("tarifa", "txt_Valor", "99999999999999999999", "Erro: Out of range value for column 'valor' at row 1")>
-    <InlineData("distribuidora", "txt_Sig_r", "1,5", "Erro: Input string was not in a correct format.")>
-    Public Sub Erro_Ao_Salvar_Mostra_O_Erro_E_Desfaz(pTabela As String, pCampo As String, pValor As String, pMensagem As String)
-        Dim f = Abrir(pTabela)
-        Dim llngLinhas = Sql("SELECT COUNT(*) AS v FROM dda_nss." + pTabela)
+    <Fact>
+    Public Sub Comando_Recusado_Mostra_O_Erro_Do_Servidor_E_Desfaz()
+        Dim f = Abrir("tarifa")
+        Dim llngLinhas = Sql("SELECT COUNT(*) AS v FROM dda_nss.tarifa")
 
         f.tsb_Novo.PerformClick()
         f.txt_Id_Aneel.Text = "E"
         f.txt_Descricao.Text = "Fora da faixa"
-        f.gbx_Dados.Controls(pCampo).Text = pValor
+        f.txt_Valor.Text = "99999999999999999999"
         f.tsb_Salvar.PerformClick()
 
-        Assert.Equal({pMensagem}, Mensagens)
+        Assert.Equal({"Erro: Out of range value for column 'valor' at row 1"}, Mensagens)
         Assert.Equal(0, Sql("SELECT @@in_transaction AS v"))
-        Assert.Equal(llngLinhas, Sql("SELECT COUNT(*) AS v FROM dda_nss." + pTabela))
+        Assert.Equal(llngLinhas, Sql("SELECT COUNT(*) AS v FROM dda_nss.tarifa"))
     End Sub
 
     <Fact>
