@@ -549,7 +549,7 @@ Public Class frm_Cadastro_Dinamico
     ''' adjusted.
     ''' </summary>
     Private Sub AjustaCampos()
-        Dim lint_Max_Length As Long = 43 'tam padrao campo id_aneel
+        Dim lint_Largura As Long = 43 'tam padrao campo id_aneel
         Dim lint_Id_Aneel As Long = 0
 
         Try
@@ -563,18 +563,18 @@ Public Class frm_Cadastro_Dinamico
                     If (lint_Id_Aneel > 0) Then
                         Select Case lint_Id_Aneel
                             Case Is <= 3
-                                lint_Max_Length = 43
+                                lint_Largura = 43
                             Case 4
-                                lint_Max_Length = lint_Max_Length + 10
+                                lint_Largura = lint_Largura + 10
                             Case 5
-                                lint_Max_Length = lint_Max_Length + 20
+                                lint_Largura = lint_Largura + 20
                             Case 6
-                                lint_Max_Length = lint_Max_Length + 30
+                                lint_Largura = lint_Largura + 30
                             Case 7
-                                lint_Max_Length = lint_Max_Length + 40
+                                lint_Largura = lint_Largura + 40
                         End Select
                         txt_Id_Aneel.MaxLength = lint_Id_Aneel
-                        txt_Id_Aneel.Width = lint_Max_Length
+                        txt_Id_Aneel.Width = lint_Largura
                     End If
                 End If
 
