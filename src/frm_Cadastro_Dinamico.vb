@@ -267,7 +267,7 @@ Public Class frm_Cadastro_Dinamico
             ' exception shows its own message. ROLLBACK runs in both cases, so a transaction started
             ' above never stays open.
             If (Clas_MySQL.Adodb_Connection.Errors.Count > 0) Then
-                MessageBox.Show("Erro: " + Clas_MySQL.Adodb_Connection.Errors.Item(Clas_MySQL.Adodb_Connection.Errors.Count - 1).Description.ToString(), Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Erro: " + Clas_MySQL.Adodb_Connection.Errors.Item(Clas_MySQL.Adodb_Connection.Errors.Count - 1).Description, Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
                 MessageBox.Show("Erro: " + ex.Message, Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
@@ -320,7 +320,7 @@ Public Class frm_Cadastro_Dinamico
             End If
         Catch ex As Exception
             If (Clas_MySQL.Adodb_Connection.Errors.Count > 0) Then
-                MessageBox.Show("Erro: " + Clas_MySQL.Adodb_Connection.Errors.Item(Clas_MySQL.Adodb_Connection.Errors.Count - 1).Description.ToString(), Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Erro: " + Clas_MySQL.Adodb_Connection.Errors.Item(Clas_MySQL.Adodb_Connection.Errors.Count - 1).Description, Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Clas_MySQL.Adodb_Connection.Execute("ROLLBACK")
             Else
                 MessageBox.Show("Erro: " + ex.Message, Default_MessageBox_System, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -443,7 +443,7 @@ Public Class frm_Cadastro_Dinamico
                 Localizar(Convert.ToDouble(sender.Text), "Geral")
             End If
         Else
-            If (sender.Text.ToString.Trim.Length = 0) Then
+            If (sender.Text.Trim.Length = 0) Then
                 sender.Text = "0"
             End If
         End If
